@@ -46,6 +46,7 @@ Partial Public Class frm_Retiradas
     Private Shared _Instance As frm_Retiradas
 
     Public Sub New()
+        InitializeComponent()
         ObtenerDisco_Procesador(Disco, Procesador)
 
         ' conexion must be set before the resizer and obtenerNombreBD, which both read it.
@@ -102,7 +103,7 @@ Partial Public Class frm_Retiradas
         principal_ancho = Me.Width
         principal_alto = Me.Height
 
-        Translate()
+        TraducirFormulario()
 
     End Sub
 

@@ -1,9 +1,9 @@
 ' Handles the form's window behaviour: rescaling, hover hints, colour schemes and translation.
-' ResizeBegin stores the size in ancho and Alto. ResizeEnd, or maximising, hands the old and new
-' sizes to objUtilidades.CambiarTamaño and then stores the result as the next baseline, so each
+' ResizeBegin stores the size in principal_ancho and principal_alto. ResizeEnd, or maximising, hands
+' the old and new sizes to dimensiones.CambiarTamaño and then stores the result as the next baseline, so each
 ' rescale starts from the size the previous one left. The zoom buttons and the flag show a hint
 ' label while the pointer is over them, and two of the buttons reduce resolution or cycle colours
-' through objColorear when clicked. Translation runs only for languages other than "Castellano",
+' through Colorear when clicked. Translation runs only for languages other than "Castellano",
 ' and tmrIdiomas fits Frame4 above the language list on its first tick.
 Imports Utilidades
 Imports PanelTactil
@@ -16,31 +16,31 @@ Partial Public Class frm_Retiradas
 
     ''' <summary>
     ''' Records the size that the next ResizeEnd scales from; the maximise path in Resize uses the
-    ''' same ancho and Alto baseline.
+    ''' same principal_ancho and principal_alto baseline.
     ''' </summary>
     Private Sub frm_Retiradas_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
-        ancho = Me.Width
-        Alto = Me.Height
+        principal_ancho = Me.Width
+        principal_alto = Me.Height
 
     End Sub
     Private Sub frm_Retiradas_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
 
         ' Example: recorded at 800x600 and dragged to 1000x750, the form is set back to 800x600,
-        ' then CambiarTamaño gets 800, 600, 1000, 750 and gConTouch.
+        ' then CambiarTamaño gets 800, 600, 1000, 750 and the touch flag.
         Dim anchoActual As Double = Me.Width
         Dim altoActual As Double = Me.Height
 
         ' The form returns to the recorded size before the call, so CambiarTamaño starts from the
         ' dimensions it is passed as the old ones.
-        Me.Width = ancho
-        Me.Height = Alto
+        Me.Width = principal_ancho
+        Me.Height = principal_alto
 
-        objUtilidades.CambiarTamaño(Me, ancho, Alto, anchoActual, altoActual, gConTouch)
+        dimensiones.CambiarTamaño(Me, principal_ancho, principal_alto, anchoActual, altoActual, EjecutarBoolean(0))
 
         ' Re-reads whatever size CambiarTamaño left, so the next drag scales from it rather than
         ' from the earlier baseline.
-        ancho = Me.Width
-        Alto = Me.Height
+        principal_ancho = Me.Width
+        principal_alto = Me.Height
 
 
     End Sub
@@ -54,13 +54,13 @@ Partial Public Class frm_Retiradas
             Dim anchoActual As Double = Me.Width
             Dim altoActual As Double = Me.Height
 
-            Me.Width = ancho
-            Me.Height = Alto
+            Me.Width = principal_ancho
+            Me.Height = principal_alto
 
-            objUtilidades.CambiarTamaño(Me, ancho, Alto, anchoActual, altoActual, gConTouch)
+            dimensiones.CambiarTamaño(Me, principal_ancho, principal_alto, anchoActual, altoActual, EjecutarBoolean(0))
 
-            ancho = Me.Width
-            Alto = Me.Height
+            principal_ancho = Me.Width
+            principal_alto = Me.Height
 
         End If
     End Sub
@@ -68,7 +68,7 @@ Partial Public Class frm_Retiradas
     ''' Runs on fr_Zoom1 clicks despite its name, not on the form's Load event.
     ''' </summary>
     Private Sub frm_consulta_salidas_Load(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        objUtilidades.ReducirResolucion(Me)
+        dimensiones.ReducirResolucion(Me)
 
     End Sub
 
@@ -115,8 +115,8 @@ Partial Public Class frm_Retiradas
     Private Sub fr_Zoom2_Click(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
         ' The index is advanced first so ColorearFormulario repaints with the next scheme, not the
         ' current one.
-        objColorear.AumentarIndicecol()
-        objColorear.ColorearFormulario(Me)
+        Colorear.AumentarIndicecol()
+        Colorear.ColorearFormulario(Me)
     End Sub
     Private Sub fr_Zoom3_Click(sender As Object, e As EventArgs) Handles fr_Zoom3.Click
 
@@ -128,7 +128,7 @@ Partial Public Class frm_Retiradas
     Private Sub TraducirFormulario()
         ' Only a language other than "Castellano" triggers translation; each call builds a new
         ' Idiomas and passes it conn and this form.
-        If gIdioma <> "Castellano" Then
+        If Traducir <> "Castellano" Then
             idiomas = New Utilidades.Idiomas
             idiomas.TraducirFormulario(conn, Me)
         End If

@@ -59,8 +59,8 @@ Partial Public Class frm_Retiradas
     Public Sub PantallaInicial()
         CargarDatosIniciales()
 
-        Call InicializarObjetosPanelEmpleado()
-        Call PanelEntradaEmpleado()
+        Call InsertarEmpleados()
+        Call Mostrar()
 
         ' Frame4 stays hidden unless AccesoAdministrador contains localized text 1939.
         If AccesoAdministrador.Contains(VariablesGlobales.Instance.Idioma.DevuelveTexto(1939, "")) = True Then
@@ -78,6 +78,7 @@ Partial Public Class frm_Retiradas
         ' PATRON_CAJA gives 0 decimal places.
         If DR.Read Then
             Patron_Apertura = CInt(IIf(IsDBNull(DR("PATRON_CAJA")), 0, DR("PATRON_CAJA")))
+            Importe_Minimo_Retirada = CDbl(IIf(IsDBNull(DR("IMPORTE_MINIMO_RETIRADAS")), 0, DR("IMPORTE_MINIMO_RETIRADAS")))
         End If
 
         ' CajaActual is concatenated into the SQL text as-is, so it must hold a plain till code.
@@ -89,7 +90,7 @@ Partial Public Class frm_Retiradas
         End If
     End Sub
 
-    Private Sub lblTitulo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lblTitulo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblTitulo.Click
         ' Builds StartupPath\ayuda\ plus the lowercased title with colons removed plus .pdf, and
         ' opens it with the default program only if the file exists.
         If System.IO.File.Exists(Application.StartupPath & "\ayuda\" & LCase(Replace(lblTitulo.Text, ":", "")) & ".pdf") Then

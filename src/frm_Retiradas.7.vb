@@ -41,6 +41,7 @@ Partial Public Class frm_Retiradas
     ''' assign Temporal to it.
     ''' </summary>
     Shared g_Parent As frm_Retiradas
+    Shared Temporal As frm_Retiradas
 
     ' Almacena el total de decimales para la moneda.
     Dim gtotalDecimales As Integer

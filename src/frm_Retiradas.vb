@@ -144,6 +144,17 @@ Partial Public Class frm_Retiradas
         r = tamaño
         vi = New VariablesIniciales
         Traducir = idiomaTrad
+        ' The other parts read the caller's values, and the till's settings, under their own names.
+        Me.conexion = conexion : Cn = conexion : conn = conexion
+        Conexion_Remota = CadenaConexion : oConexion = CadenaConexion : ConexionBD = CadenaConexion : objConexionBD = CadenaConexion
+        dimensiones = tamaño : Redimen = tamaño : objRedimensionar = tamaño
+        Me.Disco = disco : Procesador = proc
+        CajaActual = My.Settings.CodigoCaja : codCaja = CajaActual
+        sTienda = My.Settings.CodigoTienda : sTipoMon = My.Settings.TipoMoneda : gLibro = My.Settings.Libro
+        FormatoFecha = My.Settings.FormatoFecha : gFormatoFechaHora = My.Settings.FormatoFechaHora
+        FormatoDecimales = My.Settings.Decimales : iNDecimales = FormatoDecimales : gtotalDecimales = FormatoDecimales
+        AccesoAdministrador = My.Settings.AccesoAdministrador
+        gUsuarioBD = My.Settings.UsuarioBD : gPwdBD = My.Settings.ClaveBD : gRutaImg = Application.StartupPath & gRutaImagenes
 
         ' The path is joined with no separator added: for example, disco "D:\Tienda\" and proc
         ' "Ventas.mdb" give "D:\Tienda\Ventas.mdb", so disco must already end with one.
@@ -151,9 +162,11 @@ Partial Public Class frm_Retiradas
         ' Runs after NombreBdLocal, NombreBd and BdCentral are all assigned, so any of them is
         ' available to it.
         NombreBdOperaciones = obtenerNombreBD()
+        gNomBD = BdCentral
 
         ' Called only after every constructor argument is stored in its field.
         Call lanzarPrincipal()
+        Obj_Color = Colorear
 
         ' The connection string is lowercased before both Contains checks, and because Or is used
         ' rather than OrElse, both checks are always evaluated.

@@ -1,6 +1,6 @@
 ' Part of the Utilidades stand-in: the form's SQL is written for SQL Server and Access, and the
-' stand-in runs it on SQLite. This turns TOP n into LIMIT n, drops the dbo. owner and quotes
-' DATEADD's unit, and gives SQLite the IsNull, DATEADD and FC_HORA functions that the SQL calls.
+' stand-in runs it on SQLite. This turns TOP n into LIMIT n and IsNull into IFNULL, drops the dbo.
+' owner and quotes DATEADD's unit, and gives SQLite the DATEADD and FC_HORA functions that the SQL calls.
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -10,7 +10,6 @@ Namespace Utilidades
 
         Public Sub Registrar()
             If registrado Then Return
-            SqliteFunction.RegisterFunction(GetType(FuncionIsNull))
             SqliteFunction.RegisterFunction(GetType(FuncionDateAdd))
             SqliteFunction.RegisterFunction(GetType(FuncionHora))
             registrado = True
@@ -18,6 +17,7 @@ Namespace Utilidades
 
         Public Function Traducir(ByVal sql As String) As String
             sql = Regex.Replace(sql, "\bdbo\.", "", RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "\bIsNull\s*\(", "IFNULL(", RegexOptions.IgnoreCase)
             sql = Regex.Replace(sql, "\bDATEADD\s*\(\s*(\w+)\s*,", "DATEADD('$1',", RegexOptions.IgnoreCase)
             Dim m = Regex.Match(sql, "\bSELECT\s+TOP\s+(\d+)\s+", RegexOptions.IgnoreCase)
             While m.Success
@@ -45,14 +45,6 @@ Namespace Utilidades
             Return TimeSpan.Parse(texto)
         End Function
     End Module
-
-    <SqliteFunction(Name:="IsNull", Arguments:=2, FuncType:=FunctionType.Scalar)>
-    Public Class FuncionIsNull
-        Inherits SqliteFunction
-        Public Overrides Function Invoke(ByVal args() As Object) As Object
-            Return If(args(0) Is Nothing OrElse IsDBNull(args(0)), args(1), args(0))
-        End Function
-    End Class
 
     ''' <summary>FC_HORA(hora): the time of day as hh:mm:ss text.</summary>
     <SqliteFunction(Name:="FC_HORA", Arguments:=1, FuncType:=FunctionType.Scalar)>

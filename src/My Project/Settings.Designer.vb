@@ -123,6 +123,18 @@ Namespace My
                 Return CType(Me("CambioMoneda"), Double)
             End Get
         End Property
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")>
+        Public ReadOnly Property UsuarioBD() As String
+            Get
+                Return CType(Me("UsuarioBD"), String)
+            End Get
+        End Property
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")>
+        Public ReadOnly Property ClaveBD() As String
+            Get
+                Return CType(Me("ClaveBD"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
