@@ -155,6 +155,7 @@ Partial Public Class frm_Retiradas
         FormatoDecimales = My.Settings.Decimales : iNDecimales = FormatoDecimales : gtotalDecimales = FormatoDecimales
         AccesoAdministrador = My.Settings.AccesoAdministrador
         gUsuarioBD = My.Settings.UsuarioBD : gPwdBD = My.Settings.ClaveBD : gRutaImg = Application.StartupPath & gRutaImagenes
+        NickDependiente = gUsuarioBD : PassDependiente = gPwdBD : DatosCajaActual = CajaActual
 
         ' The path is joined with no separator added: for example, disco "D:\Tienda\" and proc
         ' "Ventas.mdb" give "D:\Tienda\Ventas.mdb", so disco must already end with one.
