@@ -136,7 +136,7 @@ Namespace Utilidades
         End Sub
     End Class
 
-    ''' <summary>Paints a form with one of several colour schemes and moves to the next on request.</summary>
+    ''' <summary>Paints a form with one of several colour schemes (back, text, focus, box) and moves to the next on request.</summary>
     Public Class Colorear
         Private Shared ReadOnly Esquemas As Color()() = {
             New Color() {Color.FromArgb(24, 28, 32), Color.White, Color.LightYellow, Color.White},
@@ -156,6 +156,9 @@ Namespace Utilidades
             For Each hijo As Control In formulario.Controls
                 If TypeOf hijo Is Panel OrElse TypeOf hijo Is GroupBox Then ColorearFormulario(hijo)
                 If TypeOf hijo Is TextBox Then hijo.BackColor = ObtenercolorTextBox()
+                ' Buttons and boxes keep the text colour they have; labels and captions take the scheme's.
+                If TypeOf hijo Is ButtonBase OrElse TypeOf hijo Is TextBox Then hijo.ForeColor = hijo.ForeColor
+                If TypeOf hijo Is Label OrElse TypeOf hijo Is GroupBox Then hijo.ForeColor = Esquemas(indice)(1)
             Next
         End Sub
 

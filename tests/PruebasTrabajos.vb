@@ -108,6 +108,26 @@ Module PruebasTrabajos
         Igual(True, f.IsDisposed, "form closed after the notice")
     End Sub
 
+    Public Sub PruebaTraduccion()
+        Dim cn = NuevaBase()
+        Ejecutar("INSERT INTO TRADUCCIONES VALUES ('Aceptar', 'Accept')")
+        Ejecutar("INSERT INTO TRADUCCIONES VALUES ('Salir', 'Exit')")
+        Dim f = New frm_Retiradas(cn, "", "", New Redimensionar(cn, "", ""), "English")
+        Igual("Accept", Ctl(f, "cmdAceptar").Text, "accept translated")
+        Igual("Exit", Ctl(f, "cmd_Salir").Text, "exit translated")
+        Igual("Aceptar", Ctl(Abrir(cn), "cmdAceptar").Text, "Castellano keeps the text")
+    End Sub
+
+    Public Sub PruebaBanderaAbreConfiguracionRegional()
+        Dim cn = NuevaBase()
+        Dim f = Cargada(cn)
+        Lanzar(Ctl(f, "Bandera"), "Click")
+        Dim regional = Application.OpenForms.OfType(Of ConfRegional.frm_Principal)().Single()
+        regional.Close()
+        Igual(True, regional.Conexion Is cn, "form's connection handed on")
+        Igual("1", regional.DatosCaja, "till data handed on")
+    End Sub
+
     Public Sub PruebaTamañoColorEImagen()
         Dim f = Cargada(NuevaBase())
         Dim boton = Ctl(f, "cmdAceptar")
