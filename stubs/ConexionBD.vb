@@ -1,6 +1,5 @@
 ' Stand-in for the maker's Utilidades.ConexionBD: runs the SQL it is given for real, on the SQLite
 ' file that the OleDbConnection stand-in names, after DialectoSql has adapted it.
-Imports Mono.Data.Sqlite
 
 Namespace Utilidades
     Public Class ConexionBD

@@ -1,8 +1,6 @@
 ' Part of the Utilidades stand-in: the form's SQL is written for SQL Server and Access, and the
 ' stand-in runs it on SQLite. This turns TOP n into LIMIT n and IsNull into IFNULL, drops the dbo.
 ' owner and quotes DATEADD's unit, and gives SQLite the DATEADD and FC_HORA functions that the SQL calls.
-Imports System.Text.RegularExpressions
-Imports Mono.Data.Sqlite
 
 Namespace Utilidades
     Public Module DialectoSql

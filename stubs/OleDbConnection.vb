@@ -1,7 +1,6 @@
 ' Stand-in for System.Data.OleDb.OleDbConnection, which Mono does not implement. It lies in the
 ' global namespace so that the form's OleDbConnection resolves to it; it keeps the connection
 ' string and hands the database file named by "Data Source" to SQLite (Mono.Data.Sqlite).
-Imports Mono.Data.Sqlite
 
 Public Class OleDbConnection
     Private _cadena As String

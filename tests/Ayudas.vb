@@ -1,7 +1,5 @@
 ' Helpers for the tests: a database made from the schema in Retiradas.sql, the form opened as the
 ' start opens it, and events raised on the form's controls as Windows Forms raises them.
-Imports System.Reflection
-Imports Mono.Data.Sqlite
 
 Module Ayudas
     Public Ruta As String

@@ -1,5 +1,4 @@
 ' Runs every Sub whose name starts with Prueba in the test modules and prints "N passed, N failed".
-Imports System.Reflection
 
 Module Principal
     Function Main() As Integer
