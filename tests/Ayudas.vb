@@ -36,8 +36,8 @@ Module Ayudas
         Return CInt(Date.Now.ToString("yyyyMMdd"))
     End Function
 
-    Function Abrir(ByVal cn As OleDbConnection) As frm_Retiradas
-        Return New frm_Retiradas(cn, "", "", New Redimensionar(cn, "", ""), "Castellano")
+    Function Abrir(ByVal cn As OleDbConnection, Optional ByVal idioma As String = "Castellano") As frm_Retiradas
+        Return New frm_Retiradas(cn, "", "", New Redimensionar(cn, "", ""), idioma)
     End Function
 
     ''' <summary>The form as the start leaves it after Load, without showing it.</summary>

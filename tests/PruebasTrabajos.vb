@@ -112,7 +112,7 @@ Module PruebasTrabajos
         Dim cn = NuevaBase()
         Ejecutar("INSERT INTO TRADUCCIONES VALUES ('Aceptar', 'Accept')")
         Ejecutar("INSERT INTO TRADUCCIONES VALUES ('Salir', 'Exit')")
-        Dim f = New frm_Retiradas(cn, "", "", New Redimensionar(cn, "", ""), "English")
+        Dim f = Abrir(cn, "English")
         Igual("Accept", Ctl(f, "cmdAceptar").Text, "accept translated")
         Igual("Exit", Ctl(f, "cmd_Salir").Text, "exit translated")
         Igual("Aceptar", Ctl(Abrir(cn), "cmdAceptar").Text, "Castellano keeps the text")
