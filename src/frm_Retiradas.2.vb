@@ -41,7 +41,8 @@ Partial Public Class frm_Retiradas
     Dim Conexion_Remota As ConexionBD
 
     ''' <summary>
-    ''' Holds the single form handed out by Instance; it stays Nothing until the first access.
+    ''' Holds the single form handed out by Instance; it stays Nothing until the first access, and
+    ''' the next access after the form is closed replaces it.
     ''' </summary>
     Private Shared _Instance As frm_Retiradas
 
@@ -77,10 +78,10 @@ Partial Public Class frm_Retiradas
 
     Public Shared ReadOnly Property Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idiomaTrad As String) As frm_Retiradas
         Get
-            If _Instance Is Nothing Then
+            If _Instance Is Nothing OrElse _Instance.IsDisposed Then
                 _Instance = New frm_Retiradas(conexion, disco, proc, tamaño, idiomaTrad)
             Else
-                ' A later access creates nothing new and only brings the existing form forward.
+                ' While the form is open, a later access creates nothing new and only brings it forward.
                 _Instance.Activate()
             End If
 

@@ -87,10 +87,10 @@ Partial Public Class frm_Retiradas
 
         oDataReader = oConexion.ConsultaBD_DataTableReader(consulta)
 
-        ' Uses If, not While, so only the first cash-in row read for this till is added.
-        If oDataReader.Read Then
+        ' Every cash-in row read for this till is added.
+        While oDataReader.Read
             CajaInicial = CajaInicial + oDataReader("CANTIDAD")
-        End If
+        End While
         oDataReader.Close()
 
         Return CajaInicial
@@ -111,10 +111,9 @@ Partial Public Class frm_Retiradas
         While oDataReader.Read
             If IsDBNull(oDataReader("TOTAL")) = False Then
                 If oDataReader("TOTAL") > 0 Then
-                    ' Assigns rather than adds, so after this loop TotalIVA holds the TOTAL of the
-                    ' last positive invoice read; rows with a null or non-positive TOTAL are
+                    ' Adds each positive invoice; rows with a null or non-positive TOTAL are
                     ' skipped here and in each loop below.
-                    TotalIVA = FormatNumber(oDataReader("TOTAL"), FormatoDecimales)
+                    TotalIVA = TotalIVA + FormatNumber(oDataReader("TOTAL"), FormatoDecimales)
                 End If
             End If
 
@@ -135,7 +134,7 @@ Partial Public Class frm_Retiradas
         oDataReader.Close()
 
         ''tarjetas
-        consulta = "SELECT * FROM VENTAS WHERE UPPER(COD_FORMAPAGO)='TAR' AND TIPO = 'S' AND FECHA = '" & Format(dia, FormatoFecha) & "'"
+        consulta = "SELECT * FROM VENTAS WHERE UPPER(COD_FORMAPAGO)='TAR' AND TIPO = 'S' AND COD_CAJA = '" & Replace(codCaja, "'", "''") & "' AND FECHA = '" & Format(dia, FormatoFecha) & "'"
         oDataReader = oConexion.ConsultaBD_DataTableReader(consulta)
 
         While oDataReader.Read
@@ -174,8 +173,8 @@ Partial Public Class frm_Retiradas
         End While
         oDataReader.Close()
 
-        ' Example: invoices of 200 then 300 leave 300; a 50 card invoice makes 350 and 40 of S
-        ' card sales makes 390; a D row with IMPORTE 30 gives 360, and an R row of 10 leaves 350.
+        ' Example: invoices of 200 and 300 make 500; a 50 card invoice makes 550 and 40 of S
+        ' card sales makes 590; a D row with IMPORTE 30 gives 560, and an R row of 10 leaves 550.
         Return TotalIVA
     End Function
 

@@ -83,6 +83,7 @@ Partial Public Class frm_Retiradas
                 ' example, IMPOR 200 and DESCU 15 give 185.
                 Efectivo = Importe - Descuento
             End If
+            dtrRetiradas.Close()
             'Garantias
             'la anulada también está en la misma tabla. No se pone el tique de anulada pero si debemos tener en cuenta el efectivo.
             SQL = "select SUM(GAR_IMPOR) IMPOR, SUM(GAR_DESCU) DESCU from GARANTIAS" & vbLf
@@ -111,6 +112,7 @@ Partial Public Class frm_Retiradas
                 ' 185 to 230.
                 Efectivo = Efectivo + (Importe - Descuento)
             End If
+            dtrGarantias.Close()
 
         Else
             'Alzira, Gavi y otras tiendas que se vayan añadiendo, solo ventas, futuras retiradas y porcupónes de precio
@@ -169,6 +171,7 @@ Partial Public Class frm_Retiradas
                 ' Esto arreglaría el problema en Alzira de las NC en caja cerrada en euros. Pero habria que arreglar el caso que el 
                 'fichero de variables este en pts
                 Efectivo = Importe - Efec
+                dtrEfectivo.Close()
 
             Else
 
@@ -205,15 +208,16 @@ Partial Public Class frm_Retiradas
                 End While
                 dtrVentas.Close()
 
-                ' Saca el efectivo sin * en la varianza y hay más de una linea en cabcaj
+                ' Saca el efectivo sin * en la varianza y hay más de una linea en cabcaj: the
+                ' header rows that no variance row of the same window pairs with.
                 SQL = "select CAC_IMPORT, CAC_IMPEFE, (CAC_IMPORT - CAC_IMPEFE) Calculo"
-                SQL = SQL & " from CABCAJ, VARIANZAS"
+                SQL = SQL & " from CABCAJ"
                 SQL = SQL & " Where "
                 SQL = SQL & " CAC_CODTIE='" & sTienda & "'"
                 SQL = SQL & " And CAC_NUMTPV= '" & cTIPOPERIF_TPV & "'"
                 SQL = SQL & " and CAC_TPVNUM='" & ConfiguracionTPV.Retiradas.CajeroPorDefecto & "'"
                 SQL = SQL & " And CAC_FECHA = " & Format(FechaDia, sFormatoFechaBD)
-                SQL = SQL & " AND VAR_CODTIE=CAC_CODTIE"
+                SQL = SQL & " AND NOT EXISTS (SELECT * FROM VARIANZAS WHERE VAR_CODTIE=CAC_CODTIE"
                 SQL = SQL & " AND VAR_NUMTPV=CAC_NUMTPV"
                 SQL = SQL & " AND VAR_TPVNUM=CAC_TPVNUM"
                 SQL = SQL & " AND VAR_FECHA=CAC_FECHA"
@@ -221,7 +225,7 @@ Partial Public Class frm_Retiradas
                 SQL = SQL & " CAC_HORA BETWEEN VAR_HORAPO AND VAR_HORARE"
                 SQL = SQL & " OR"
                 SQL = SQL & " VAR_HORARE BETWEEN CAC_HORA AND CAC_HORA1"
-                SQL = SQL & ")"
+                SQL = SQL & "))"
                 dtrVentas = ConexionBD.ConsultaBD_DataTableReader(SQL)
 
                 While dtrVentas.Read

@@ -132,7 +132,7 @@ Partial Public Class frm_Retiradas
 
     ''' <summary>
     ''' Returns the current date and time, moved forward one day when the stored working day crosses
-    ''' midnight.
+    ''' midnight and its end hour has come.
     ''' </summary>
     Function AsignarDiaVenta() As Date
 
@@ -155,8 +155,8 @@ Partial Public Class frm_Retiradas
                 hora_inicio_dia = CInt(Format(dtrDia(Campos_Varios.HoraInicio), Format_fecha_hora.Hora))
                 hora_fin = CInt(Format(dtrDia(Campos_Varios.HoraFin), Format_fecha_hora.Hora))
             Catch ex As Exception
-                hora_inicio_dia = ""
-                hora_fin = ""
+                hora_inicio_dia = 0
+                hora_fin = 0
             End Try
         End If
 
@@ -168,10 +168,10 @@ Partial Public Class frm_Retiradas
 
             ' Si hora actual es menor que la hora de fin, debe ser el mismo día;
             ' en caso contrario ponemos el día de mañana.
-            If hora_actual < hora_fin Then
-                ' Traced from the code: with start 20 and end 4, a call at 02:00 gives 2 < 4 and
-                ' returns tomorrow, while one at 21:00 returns today; when the start hour is not
-                ' above the end hour, today is returned.
+            If hora_actual >= hora_fin Then
+                ' With start 20 and end 4, a call at 02:00 gives 2 < 4 and returns today, while one
+                ' at 21:00 returns tomorrow; when the start hour is not above the end hour, today
+                ' is returned.
                 diaVenta = Date.Now.AddDays(1)
             End If
         End If
@@ -183,8 +183,7 @@ Partial Public Class frm_Retiradas
     ' *** Inserta en el panel todos los emplados para poder registrar gastos o retiradas
     ' *** Estos empleados pueden ser inactivos si son administradores
     Private Sub InsertarEmpleados()
-        ' pos rises by 100 per employee, so pos Mod 1000 is 0 for the 1st, 11th, 21st row and 100
-        ' to 900 for the others.
+        ' pos rises by 100 per employee, so (pos - 1000) \ 100 Mod 4 goes 0, 1, 2, 3 and round again.
         Dim pos As Integer = 1000
         Dim lstPanel As New List(Of Object)
         Dim dtrEmpleado As DataTableReader
@@ -209,7 +208,7 @@ Partial Public Class frm_Retiradas
             If dtrEmpleado(Campos_Empleado.ColorBoton).ToString.Length > 0 Then
                 objPanel_Empleado.ColorBoton = Color.FromArgb(CInt(dtrEmpleado(Campos_Empleado.ColorBoton)))
             Else
-                Dim resto = pos Mod 1000
+                Dim resto = (pos - 1000) \ 100 Mod 4
                 objPanel_Empleado.ColorBoton = ObtenerColor(resto)
             End If
             objPanel_Empleado.AlineacionTextoLabel = ContentAlignment.MiddleCenter
@@ -309,8 +308,8 @@ Partial Public Class frm_Retiradas
         strSQL += "'" + Date.Now.ToShortTimeString + "', "
         strSQL += "" & codigoEmp & ", "
         ' The amount text has passed through the KeyPress filter; empty text makes CDbl raise an
-        ' exception before any insert.
-        strSQL += "" & CDbl(txtImporte.Text) & ", "
+        ' exception before any insert. The number is written with a point, whatever the culture.
+        strSQL += "" & CDbl(txtImporte.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", "
         ' The book value is stored with quotes doubled, and it is the same value the totals filter
         ' by.
         strSQL += "'" + Replace(gLibro, "'", "''") + "' "

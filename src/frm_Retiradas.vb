@@ -25,8 +25,8 @@ Partial Public Class frm_Retiradas
     ''' </summary>
     Private vi As New VariablesIniciales
     Private NombreBdLocal As String
-    Private NombreBdTpv As Double
-    Private NombreBdAlbaranes As Double
+    Private NombreBdTpv As String
+    Private NombreBdAlbaranes As String
     Private Traducir As String
     Private BdCentral As String
     Private NombreBdOperaciones As String

@@ -38,8 +38,8 @@ Namespace Utilidades
     End Module
 
     Public Class VariablesIniciales
-        Public nombreBD_Tpv As Double
-        Public nombrebd_albaran As Double
+        Public nombreBD_Tpv As String
+        Public nombrebd_albaran As String
     End Class
 
     Public Class VariablesGlobales

@@ -13,6 +13,8 @@ Module PruebasTrabajos
         Igual("Retiradas de caja", Ctl(f, "lblTitulo").Text, "title from the form's resources")
         Igual(Screen.PrimaryScreen.WorkingArea.Width, f.Width, "width after lanzarPrincipal")
         Igual(True, f Is frm_Retiradas.Instance(Nothing, "", "", Nothing, ""), "second access gives the same form")
+        f.Close()
+        Igual(False, frm_Retiradas.Instance(cn, "", "", New Redimensionar(cn, "", ""), "Castellano").IsDisposed, "a new form once closed")
     End Sub
 
     Public Sub PruebaCargaCajaYUnBotonPorEmpleado()
@@ -31,18 +33,19 @@ Module PruebasTrabajos
         Dim cn = NuevaBase()
         Ejecutar("INSERT INTO CONFIGURACION_ANTIEST VALUES (@p0, 100)", Hoy())
         Ejecutar("INSERT INTO CAJAS_DINERO_LINEA VALUES ('1', 'E', 50)")
+        Ejecutar("INSERT INTO CAJAS_DINERO_LINEA VALUES ('1', 'E', 25)")
         Ejecutar("INSERT INTO VENTAS VALUES ('F', '1', @p0, 500, 500, 'EFE', 'TK')", Hoy())
         Ejecutar("INSERT INTO CABCAJ VALUES ('01', 'T', '1', @p0, 580, 500, '09:00:00', '21:00:00')", HoyNumero())
         Ejecutar("INSERT INTO RETIRADAS_EMPLEADO VALUES (@p0, '10:00', 1, 30, 'RETIRADA')", Date.Now.ToShortDateString())
         Ejecutar("INSERT INTO RETIRADAS_EMPLEADO VALUES (@p0, '10:00', 1, 900, 'OTRO')", Date.Now.ToShortDateString())
         Ejecutar("INSERT INTO GASTOS_EMPLEADO VALUES (@p0, '11:00', 2, 20, 'RETIRADA')", Date.Now.ToShortDateString())
         Dim f = Cargada(cn)
-        Igual("150.00", Ctl(f, "lblinicial").Text, "opening float plus cash in")
+        Igual("175.00", Ctl(f, "lblinicial").Text, "opening float plus every cash in")
         Igual("500.00", Ctl(f, "lblfacturado").Text, "invoiced")
-        Igual("230.00", Ctl(f, "lblcaja").Text, "opening plus cash")
+        Igual("255.00", Ctl(f, "lblcaja").Text, "opening plus cash")
         Igual("30.00", Ctl(f, "lblRetirado").Text, "withdrawn in this book")
         Igual("20.00", Ctl(f, "lblGastos").Text, "expenses")
-        Igual("180.00", Ctl(f, "lblPuedeRetirar").Text, "can withdraw")
+        Igual("205.00", Ctl(f, "lblPuedeRetirar").Text, "can withdraw")
     End Sub
 
     Public Sub PruebaFiltroDeImporteYMinimo()
@@ -68,12 +71,12 @@ Module PruebasTrabajos
         Igual(False, Visible(Ctl(f, "GroupBox1")), "amount step hidden")
     End Sub
 
-    Function Elegir(ByVal clave As String) As frm_Retiradas
+    Function Elegir(ByVal clave As String, Optional ByVal importe As String = "40") As frm_Retiradas
         Dim cn = NuevaBase()
         Empleados()
         Dim f = Cargada(cn)
         Lanzar(Ctl(f, "panelEmpleados").Controls(1), "Click")
-        Ctl(f, "txtImporte").Text = "40"
+        Ctl(f, "txtImporte").Text = importe
         Ctl(f, "txtClave").Text = clave
         Lanzar(Ctl(f, "cmdAceptarEmpleado"), "Click")
         Return f
@@ -83,6 +86,14 @@ Module PruebasTrabajos
         Dim f = Elegir("5678")
         Igual(1L, Ejecutar("SELECT COUNT(*) FROM RETIRADAS_EMPLEADO WHERE IdEmpleado = 2 AND Cantidad = 40 AND TipoMarcaje = 'RETIRADA' AND Fecha = @p0", Date.Now.ToShortDateString()), "one row saved")
         Igual(True, f.IsDisposed, "form closed")
+
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            Elegir("5678", "40,5")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        End Try
+        Igual(1L, Ejecutar("SELECT COUNT(*) FROM RETIRADAS_EMPLEADO WHERE Cantidad = 40.5"), "amount with a decimal comma saved")
     End Sub
 
     Public Sub PruebaClaveErroneaNoGuardaNada()
