@@ -121,14 +121,14 @@ Partial Public Class frm_Retiradas
     End Sub
 
     Private Sub cmdAceptar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAceptar.Click
-        Dim Importe2 As Decimal
-        Avisador.LimpiarError(Importe2)
+        Dim Importe As Decimal
+        Avisador.LimpiarError(Importe)
 
         'Capturamos el error por el que no se efectua la retirada
-        Importe2 = CDec(FormatNumber(Val(txtImporte.Text), Patron_Apertura, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault))
+        Importe = CDec(FormatNumber(Val(txtImporte.Text), Patron_Apertura, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault))
         ' Accepts only amounts that are not negative and strictly above the minimum. With a
         ' minimum of 5, an amount of 5 is rejected and 5.01 is accepted.
-        If (Importe2 < 0) = False And (Not (Importe2 <= Importe_Minimo_Retirada)) = True Then
+        If (Importe < 0) = False And (Not (Importe <= Importe_Minimo_Retirada)) = True Then
             ' GroupBox2 takes GroupBox1's position so the employee step appears in the same place.
             GroupBox2.Location = GroupBox1.Location
             GroupBox2.Visible = True

@@ -31,11 +31,11 @@ Partial Public Class frm_Retiradas
     Private Sub Mostrar()
         Dim CajaInicial As Double
         Dim TotalIVA As Double
-        Dim total As Double
+        Dim Tarjeta As Double
         Dim Efectivo As Double
         Dim Retirado As Double
         Dim Gastos As Double
-        total = 0
+        Tarjeta = 0
 
         CajaInicial = ObtenerCajaInicial()
         TotalIVA = ObtenerFacturado()
@@ -45,12 +45,12 @@ Partial Public Class frm_Retiradas
 
         ' Invoiced figure minus cash, shown as the card amount; for example, 500 invoiced and 320
         ' in cash gives 180.
-        total = TotalIVA - Efectivo
+        Tarjeta = TotalIVA - Efectivo
 
         lblinicial.Text = FormatNumber(CajaInicial, FormatoDecimales, TriState.True, TriState.False, TriState.True)
         lblfacturado.Text = FormatNumber(TotalIVA, FormatoDecimales, TriState.True, TriState.False, TriState.True)
         lblcaja.Text = FormatNumber(CajaInicial + Efectivo, FormatoDecimales, TriState.True, TriState.False, TriState.True)
-        lblTarjeta.Text = FormatNumber(total, FormatoDecimales, TriState.True, TriState.False, TriState.True)
+        lblTarjeta.Text = FormatNumber(Tarjeta, FormatoDecimales, TriState.True, TriState.False, TriState.True)
         lblRetirado.Text = FormatNumber(Retirado, FormatoDecimales, TriState.True, TriState.False, TriState.True)
         lblGastos.Text = FormatNumber(Gastos, FormatoDecimales, TriState.True, TriState.False, TriState.True)
 

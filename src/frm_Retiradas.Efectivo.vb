@@ -263,11 +263,11 @@ Partial Public Class frm_Retiradas
             SQL = SQL & " ZETA_FECHA=" & Format(FechaDia, sFormatoFechaBD)
             SQL = SQL & " AND ZETA_NUMTPV='" & cTIPOPERIF_TPV & "'" ' AQUI SE PONE ZETA_NUMTPV=T porque no está informado el numtpv en la tabla de zetas
             SQL = SQL & ")))"
-            Dim dtrVentas2 As DataTableReader = ConexionBD.ConsultaBD_DataTableReader(SQL)
-            If dtrVentas2.Read Then
-                Efectivo = Efectivo + IIf(IsDBNull(dtrVentas2.Item("IMPEFE")), 0, dtrVentas2.Item("IMPEFE"))
+            Dim dtrEfectivoZeta As DataTableReader = ConexionBD.ConsultaBD_DataTableReader(SQL)
+            If dtrEfectivoZeta.Read Then
+                Efectivo = Efectivo + IIf(IsDBNull(dtrEfectivoZeta.Item("IMPEFE")), 0, dtrEfectivoZeta.Item("IMPEFE"))
             End If
-            dtrVentas2.Close()
+            dtrEfectivoZeta.Close()
         End If
 
         ' Loads the alternative currency's decimal places. If TIPOMONEDA has no row for that code,

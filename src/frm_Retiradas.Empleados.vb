@@ -67,16 +67,16 @@ Partial Public Class frm_Retiradas
         ' The even slots of the template returned by gCadenaComandoBD(4) receive a command, the
         ' book, a table and today's date, and String.Concat then joins every slot in index order
         ' into the query text.
-        Dim sql2() As String = gCadenaComandoBD(4)
-        sql2(2) = Enum_ComandosSQLBD(6)
-        sql2(4) = gLibro
-        sql2(6) = Enum_Tablas(11)
+        Dim partesSql() As String = gCadenaComandoBD(4)
+        partesSql(2) = Enum_ComandosSQLBD(6)
+        partesSql(4) = gLibro
+        partesSql(6) = Enum_Tablas(11)
         ' The date filter is text built from the current clock with gFormatoFechaHora, so it has
         ' to match how the dates were stored.
-        sql2(8) = Format(Date.Now, gFormatoFechaHora)
-        sql2(10) = Enum_ComandosSQLBD(14)
+        partesSql(8) = Format(Date.Now, gFormatoFechaHora)
+        partesSql(10) = Enum_ComandosSQLBD(14)
 
-        Dim cadena As String = String.Concat(sql2)
+        Dim cadena As String = String.Concat(partesSql)
 
         Dim dtr As DataTableReader
         dtr = objConexionBD.ConsultaBD_DataTableReader(cadena)
@@ -104,16 +104,16 @@ Partial Public Class frm_Retiradas
     ''' <returns>Cantidad en metálico retirado.</returns>
     Function ObtenerGastos() As Double
         Dim gastos As Double = 0
-        Dim sql2() As String = gCadenaComandoBD(4)
-        sql2(2) = Enum_ComandosSQLBD(6)
-        sql2(4) = gLibro
+        Dim partesSql() As String = gCadenaComandoBD(4)
+        partesSql(2) = Enum_ComandosSQLBD(6)
+        partesSql(4) = gLibro
         ' Identical to ObtenerRetirado except for the table slot, so any change to the template
         ' layout must be made in both functions.
-        sql2(6) = Enum_Tablas(12)
-        sql2(8) = Format(Date.Now, gFormatoFechaHora)
-        sql2(10) = Enum_ComandosSQLBD(14)
+        partesSql(6) = Enum_Tablas(12)
+        partesSql(8) = Format(Date.Now, gFormatoFechaHora)
+        partesSql(10) = Enum_ComandosSQLBD(14)
 
-        Dim cadena As String = String.Concat(sql2)
+        Dim cadena As String = String.Concat(partesSql)
 
         Dim dtr As DataTableReader
         dtr = objConexionBD.ConsultaBD_DataTableReader(cadena)
@@ -286,7 +286,7 @@ Partial Public Class frm_Retiradas
         Return resultado
     End Function
 
-    Private Sub CLickAceptarEmpleado(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptarEmpleado.Click
+    Private Sub ClickAceptarEmpleado(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptarEmpleado.Click
         ' Saving needs a selected employee, a stored key and a typed password equal to that key;
         ' otherwise the click does nothing and the form stays open.
         If lblNomUsuario.Tag IsNot Nothing AndAlso Me.txtClave.Tag IsNot Nothing AndAlso Me.txtClave.Tag = Me.txtClave.Text Then
@@ -322,7 +322,7 @@ Partial Public Class frm_Retiradas
     ''' Cancel only hides both group boxes and the exit button; the form stays open and the selected
     ''' employee and tags are kept.
     ''' </summary>
-    Private Sub CLickCancelarEmpleado(sender As Object, e As EventArgs) Handles cmdCancelarEmpleado.Click
+    Private Sub ClickCancelarEmpleado(sender As Object, e As EventArgs) Handles cmdCancelarEmpleado.Click
         GroupBox2.Visible = False
         GroupBox1.Visible = False
         cmd_Salir.Visible = False

@@ -64,10 +64,7 @@ Partial Public Class frm_Retiradas
 
         End If
     End Sub
-    ''' <summary>
-    ''' Runs on fr_Zoom1 clicks despite its name, not on the form's Load event.
-    ''' </summary>
-    Private Sub frm_consulta_salidas_Load(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+    Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
         dimensiones.ReducirResolucion(Me)
 
     End Sub
@@ -129,8 +126,8 @@ Partial Public Class frm_Retiradas
         ' Only a language other than "Castellano" triggers translation; each call builds a new
         ' Idiomas and passes it conn and this form.
         If Traducir <> "Castellano" Then
-            idiomas = New Utilidades.Idiomas
-            idiomas.TraducirFormulario(conn, Me)
+            Idiomas = New Utilidades.Idiomas
+            Idiomas.TraducirFormulario(conn, Me)
         End If
     End Sub
 
