@@ -128,7 +128,7 @@ Partial Public Class frm_Retiradas
         Importe = CDec(FormatNumber(Val(txtImporte.Text), Patron_Apertura, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault))
         ' Accepts only amounts that are not negative and strictly above the minimum. With a
         ' minimum of 5, an amount of 5 is rejected and 5.01 is accepted.
-        If (Importe < 0) = False And (Not (Importe <= Importe_Minimo_Retirada)) = True Then
+        If Importe >= 0 And Importe > Importe_Minimo_Retirada Then
             ' GroupBox2 takes GroupBox1's position so the employee step appears in the same place.
             GroupBox2.Location = GroupBox1.Location
             GroupBox2.Visible = True

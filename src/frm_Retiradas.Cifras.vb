@@ -35,7 +35,6 @@ Partial Public Class frm_Retiradas
         Dim Efectivo As Double
         Dim Retirado As Double
         Dim Gastos As Double
-        Tarjeta = 0
 
         CajaInicial = ObtenerCajaInicial()
         TotalIVA = ObtenerFacturado()

@@ -43,7 +43,6 @@ Partial Public Class frm_Retiradas
         Dim FechaDia As Date = AsignarDiaVenta()
 
         Dim SQL As String
-        Dim observacion As String
 
         ' Contains is a substring match, so any shop code that embeds either constant takes this
         ' route; Or evaluates both tests.
@@ -65,7 +64,6 @@ Partial Public Class frm_Retiradas
             ' SUM over no matching rows still returns one row with NULLs, so Read succeeds and the
             ' DBNull checks below turn the sums into 0.
             If dtrRetiradas.Read Then
-                Efectivo = 0
                 Dim Importe As Double = 0
                 Dim Descuento As Double = 0
                 If IsDBNull(dtrRetiradas.Item("IMPOR")) = True Then
@@ -130,7 +128,6 @@ Partial Public Class frm_Retiradas
             SQL = SQL & " And CAC_FECHA = " & Format(FechaDia, sFormatoFechaBD)
 
             'Obtener efectivo real
-            Efectivo = 0
             Dim dtrEfectivo As DataTableReader = ConexionBD.ConsultaBD_DataTableReader(SQL)
             ' COUNT always returns exactly one row, so Read is called without checking its result;
             ' with no rows num_linea is 0 and the else path runs.
@@ -202,7 +199,7 @@ Partial Public Class frm_Retiradas
                     ' Only rows where the total exceeds the cash part add their cash. For example,
                     ' a row with import 300 and cash 120 has Calculo 180 and adds 120, while a row
                     ' with import 100 and cash 100 has Calculo 0 and is skipped.
-                    If dtrVentas.Item("Calculo") <> 0 And dtrVentas.Item("Calculo") <> 0 And dtrVentas.Item("Calculo") > 0 Then
+                    If dtrVentas.Item("Calculo") > 0 Then
                         Efectivo = Efectivo + dtrVentas("CAC_IMPEFE")
                     End If
                 End While
@@ -229,7 +226,7 @@ Partial Public Class frm_Retiradas
                 dtrVentas = ConexionBD.ConsultaBD_DataTableReader(SQL)
 
                 While dtrVentas.Read
-                    If dtrVentas.Item("Calculo") <> 0 And dtrVentas.Item("Calculo") <> 0 And dtrVentas.Item("Calculo") > 0 Then
+                    If dtrVentas.Item("Calculo") > 0 Then
                         Efectivo = Efectivo + dtrVentas("CAC_IMPEFE")
                     End If
                 End While
@@ -296,8 +293,7 @@ Partial Public Class frm_Retiradas
         SQL = SQL & " AND VENT_NUMTPV='" & cTIPOPERIF_TPV & "'"
         SQL = SQL & " AND VENT_TPVNUM = '" & ConfiguracionTPV.Retiradas.CajeroPorDefecto & "'"
         SQL = SQL & " AND VENT_FECHA = " & Format(FechaDia, sFormatoFechaBD)
-        observacion = cTexto_Traspaso_Efectivo
-        SQL = SQL & " AND (VENT_OBSERV IS NULL OR  VENT_OBSERV!='" & observacion & "')"
+        SQL = SQL & " AND (VENT_OBSERV IS NULL OR  VENT_OBSERV!='" & cTexto_Traspaso_Efectivo & "')"
         Dim dtrNegativas As DataTableReader = ConexionBD.ConsultaBD_DataTableReader(SQL)
         'Sumo lo que sale de las ventas (que se supopne que están en pts), convertido a euro el bruto
         While dtrNegativas.Read
@@ -322,8 +318,7 @@ Partial Public Class frm_Retiradas
         SQL = SQL & " AND VENT_NUMTPV='" & cTIPOPERIF_TPV & "'"
         SQL = SQL & " AND VENT_TPVNUM = '" & ConfiguracionTPV.Retiradas.CajeroPorDefecto & "'"
         SQL = SQL & " AND VENT_FECHA = " & Format(FechaDia, sFormatoFechaBD)
-        observacion = cTexto_Traspaso_Efectivo
-        SQL = SQL & " AND (VENT_OBSERV IS NULL OR  VENT_OBSERV!='" & observacion & "')"
+        SQL = SQL & " AND (VENT_OBSERV IS NULL OR  VENT_OBSERV!='" & cTexto_Traspaso_Efectivo & "')"
         Dim dtrPositivas As DataTableReader = ConexionBD.ConsultaBD_DataTableReader(SQL)
         While dtrPositivas.Read
             ' For example, with the alternative currency off and Cambio 2, a positive sale with

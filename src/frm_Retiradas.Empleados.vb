@@ -243,10 +243,7 @@ Partial Public Class frm_Retiradas
     End Sub
 
     ' *** Muestra el código y nombre del usuario seleccionado en el panel de empleados
-    Private Sub ClickEmpleado(ByVal sender As Object, ByVal opcione As ObjetoPanel) Handles objPanel_Empleado.ClickBoton
-        ' *** Asignamos el objeto del panel
-        Dim opcion As New ObjetoPanel
-        opcion = opcione
+    Private Sub ClickEmpleado(ByVal sender As Object, ByVal opcion As ObjetoPanel) Handles objPanel_Empleado.ClickBoton
 
         ' *** Obtenemos la clase del empleado
         Dim empleadoClase As ClaseEmpleado
@@ -266,7 +263,7 @@ Partial Public Class frm_Retiradas
     ''' Maps 0 to fr_Zoom1, 1 to fr_Zoom4, 2 to fr_Zoom3 and 3 to fr_Zoom2; any other value returns
     ''' Color's default value.
     ''' </summary>
-    Private Function ObtenerColor(ByVal pos As Object) As Color
+    Private Function ObtenerColor(ByVal pos As Integer) As Color
         Dim resultado As Color
         Select Case pos
             Case 1
@@ -306,10 +303,10 @@ Partial Public Class frm_Retiradas
         ' Date and time are written as text in the current culture's short formats.
         strSQL += "VALUES('" + Date.Now.ToShortDateString + "', "
         strSQL += "'" + Date.Now.ToShortTimeString + "', "
-        strSQL += "" & codigoEmp & ", "
+        strSQL += codigoEmp & ", "
         ' The amount text has passed through the KeyPress filter; empty text makes CDbl raise an
         ' exception before any insert. The number is written with a point, whatever the culture.
-        strSQL += "" & CDbl(txtImporte.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", "
+        strSQL += CDbl(txtImporte.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", "
         ' The book value is stored with quotes doubled, and it is the same value the totals filter
         ' by.
         strSQL += "'" + Replace(gLibro, "'", "''") + "' "

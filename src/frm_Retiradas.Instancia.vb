@@ -139,11 +139,9 @@ Partial Public Class frm_Retiradas
     ''' Obtiene la ruta del archivo de la BD en el que estan las tablas que vamos a utilizar para llamararlas más facilmente
     ''' </summary>
     Function obtenerNombreBD() As String
-        Dim nombreBaseDatos As String = ""
-
         ' Keeps the data source's file name without its folder, cut at the first separator from
         ' the resources.
-        nombreBaseDatos = Split(Path.GetFileName(conexion.DataSource), My.Resources.resrecursos.punto)(0)
+        Dim nombreBaseDatos As String = Split(Path.GetFileName(conexion.DataSource), My.Resources.resrecursos.punto)(0)
 
         If LCase(Conexion_Remota._conexion.ConnectionString).Contains(My.Resources.resrecursos.Proveedor_Sql) Or LCase(Conexion_Remota._conexion.ConnectionString).Contains(My.Resources.resrecursos.Proveedor_sqlodbc) Then
             ' For SQL Server the catalogue name replaces the file-derived name.
