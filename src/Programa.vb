@@ -1,7 +1,5 @@
 ' The start: opens the database (made from Retiradas.sql the first time), creates the resizer and
 ' runs the withdrawals form.
-Imports System.IO
-Imports Utilidades
 
 Public Module Programa
     Public Sub Main()
